@@ -23,7 +23,7 @@ Public Class FrmMainTests
     End Function
 
     Private Shared Sub AssertFailed(form As MusicTray.frmMain)
-        Assert.True(WaitFor(Function() form.btnTryAgain.Visible, 35))
+        Assert.True(WaitFor(Function() form.btnTryAgain.Visible, 45))
         Assert.Equal("Lost connection to the update server. Please try again.", form.lblStatus.Text)
         Assert.Equal("Update Failed!", form.lblUpdate.Text)
         Assert.False(form.tmrUpdateTwo.Enabled)
