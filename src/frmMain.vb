@@ -15,7 +15,7 @@ Public Class frmMain
         Randomize()
         ' Gives 1 to 20 updates; the size below is 250 to 1273 MB.
         Dim UpdateCount As Integer = Int((20 * Rnd()) + 1)
-        Dim UpdateSizeTotal As Long = CInt(Int((1024 * Rnd()) + 250))
+        Dim UpdateSizeTotal As Long = Int((1024 * Rnd()) + 250)
         lblStatus.Text = "Successfully connected to update server."
         lblUpdate.Text = "Downloading update 1 of " & UpdateCount & " (" & UpdateSizeTotal & "MB Remaining)"
         ' Rnd is in [0,1), so the delay is 1 to 30 whole seconds; 0.5 gives Int(16) * 1000 = 16000
