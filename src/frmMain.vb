@@ -18,8 +18,7 @@ Public Class frmMain
         Dim UpdateSizeTotal As Long = Int((1024 * Rnd()) + 250)
         lblStatus.Text = "Successfully connected to update server."
         lblUpdate.Text = "Downloading update 1 of " & UpdateCount & " (" & UpdateSizeTotal & "MB Remaining)"
-        ' Rnd is in [0,1), so the delay is 1 to 30 whole seconds; 0.5 gives Int(16) * 1000 = 16000
-        ' ms.
+        ' Rnd is in [0,1), so the delay is 1 to 30 whole seconds.
         tmrUpdateTwo.Interval = Int((30 * Rnd()) + 1) * 1000
         tmrUpdateTwo.Start()
     End Sub
