@@ -3,6 +3,11 @@ Imports System.Text.RegularExpressions
 ' Each job runs on the frmMain that the program's own start creates, driven by its own timers.
 Public Class FrmMainTests
 
+    ' The xunit runner's exit queues a Task.Delay; Mono 6.8 aborts if its timer thread first starts while the process shuts down.
+    Sub New()
+        Threading.Tasks.Task.Delay(1).Wait()
+    End Sub
+
     Private Class Start
         Inherits MusicTray.My.MyApplication
 
