@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Public Class FrmMainTests
 
     ' The xunit runner's exit queues a Task.Delay; Mono 6.8 aborts if its timer thread first starts while the process shuts down.
-    Sub New()
+    Shared Sub New()
         Threading.Tasks.Task.Delay(1).Wait()
     End Sub
 
